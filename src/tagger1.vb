@@ -131,7 +131,7 @@ Module tagger1
 
         Dim startTime As Single
         Dim currentTime As Single
-        startTime = Form1.stpWatch.Elapsed.Seconds
+        startTime = Form1.stpWatch.Elapsed.TotalSeconds
 
         'Check our progress
         While startFP = False
@@ -141,10 +141,14 @@ Module tagger1
                 ' waiting for more output
             End If
             fingerprint = fingerprint & output & vbCrLf
-            currentTime = Form1.stpWatch.Elapsed.Seconds
-            If FPProcess.HasExited = True Or currentTime - startTime > 20 Then startFP = True
+            currentTime = Form1.stpWatch.Elapsed.TotalSeconds
+            ' Lines the client wrote before it exited are still read.
+            If (FPProcess.HasExited = True AndAlso streamReader.EndOfStream) Or currentTime - startTime > 20 Then startFP = True
             Application.DoEvents()
         End While
+        ' A client still running after 20 seconds is stopped.
+        If FPProcess.HasExited = False Then FPProcess.Kill()
+        FPProcess.Dispose()
 
         ' The returned text always ends with "Completed", even when the client wrote nothing.
         fingerprint = fingerprint & "Completed"
@@ -258,7 +262,7 @@ Module tagger1
         EncodeIt = Text_Renamed
 
         ' Walks backwards so text inserted at one position doesn't shift the positions still to
-        ' visit. "Guns N' Roses" becomes "Guns+N%27++Roses".
+        ' visit. "Guns N' Roses" becomes "Guns+N%27+Roses".
         For lLoop = Len(EncodeIt) To 1 Step -1
             ' An ampersand becomes "and". Its letters lie past the current position and are not
             ' visited again.
@@ -268,8 +272,9 @@ Module tagger1
                 Case 48 To 57, 65 To 90, 97 To 122 ' Valid Characters
                 Case 32 ' Convert space to '+'
                     Mid(EncodeIt, lLoop, 1) = "+"
+                Case 47 ' A slash is encoded below
                 Case Else ' Convert everything else
-                    EncodeIt = Left(EncodeIt, lLoop - 1) & "%" & Hex(IntChar) & "+" & Mid(EncodeIt, lLoop + 1)
+                    EncodeIt = Left(EncodeIt, lLoop - 1) & "%" & Hex(IntChar) & Mid(EncodeIt, lLoop + 1)
             End Select
 
             'avoid messing with directory listings 

@@ -122,6 +122,7 @@ Public Class TaggerTests
         Assert.Equal("alternative, rock, 90s, british, melancholy, indie, britpop, sad, beautiful, chillout", GetTrackTags("Karma Police", "Radiohead"))
         Assert.Equal("alternative, rock, electronic, british, indie", GetArtistTags("Radiohead"))
         Assert.Equal("hard rock, rock, 80s, classic rock", GetTrackTags("Sweet Child O' Mine", "Guns N' Roses"))
+        Assert.Equal("hard rock, classic rock, rock", GetTrackTags("Highway to Hell", "AC/DC"))
         Assert.Equal("", GetTrackTags("Unknown", "Nobody"))
         Assert.Equal("", GetArtistTags("Nobody"))
     End Sub

@@ -43,14 +43,9 @@ Module LastfmService
 
     ''' <summary>
     ''' Compares a name of the data with one from an address, after URL decoding ('+' and %XX),
-    ''' ignoring case and taking a run of spaces as one.
+    ''' ignoring case.
     ''' </summary>
     Function SameName(ByVal name As String, ByVal fromAddress As String) As Boolean
-        Dim decoded As String = Uri.UnescapeDataString(fromAddress.Replace("+", " "))
-        Return String.Compare(OneSpace(name), OneSpace(decoded), True) = 0
-    End Function
-
-    Function OneSpace(ByVal name As String) As String
-        Return Text.RegularExpressions.Regex.Replace(name, " +", " ").Trim()
+        Return String.Compare(name, Uri.UnescapeDataString(fromAddress.Replace("+", " ")), True) = 0
     End Function
 End Module
