@@ -255,11 +255,11 @@ Module tagger1
         msxmlHTML = Nothing
     End Function
 
-    Private Function URLEncode(ByVal Text_Renamed As String) As String
+    Private Function URLEncode(ByVal Text As String) As String
         Dim IntChar As Short
         Dim lLoop As Short
         Dim EncodeIt As String
-        EncodeIt = Text_Renamed
+        EncodeIt = Text
 
         ' Walks backwards so text inserted at one position doesn't shift the positions still to
         ' visit. "Guns N' Roses" becomes "Guns+N%27+Roses".
