@@ -75,23 +75,23 @@ Module tagger1
     ''' Late binding through Object reaches Location, which the IITTrack interface does not expose.
     ''' </summary>
     Function fingerprint(ByVal track As IITTrack, ByRef name As String, ByRef artist As String) As Boolean
-        Dim fingerhead As String
+        Dim clientOutput As String
         Dim tfinger() As String
         Dim afinger() As String
 
         Dim fileTrack As Object = track
 
-        fingerhead = generateID(fileTrack.location)
+        clientOutput = generateID(fileTrack.location)
 
         ' Takes the first artist and title elements from the client output and decodes only &amp;.
         ' With no artist element the function returns False and leaves name and artist unchanged.
-        If InStr(fingerhead, "<artist>") > 0 Then
-            tfinger = Split(fingerhead, "<artist>")
+        If InStr(clientOutput, "<artist>") > 0 Then
+            tfinger = Split(clientOutput, "<artist>")
             afinger = Split(tfinger(1), "</artist>")
 
             artist = afinger(0)
 
-            tfinger = Split(fingerhead, "<title>")
+            tfinger = Split(clientOutput, "<title>")
             afinger = Split(tfinger(1), "</title>")
 
             name = afinger(0)
@@ -107,8 +107,8 @@ Module tagger1
 
 
     Private Function generateID(ByRef filename As String) As String
-        Dim startFP As Boolean
-        Dim fingerprint As String = ""
+        Dim stopFP As Boolean
+        Dim clientOutput As String = ""
         Dim Path As String = My.Application.Info.DirectoryPath & "\lastfmfpclient\lastfmfpclient.exe"
         ' The quotes keep a path with spaces as one argument.
         Dim FPArgument As String = """" & filename & """"
@@ -134,16 +134,16 @@ Module tagger1
         startTime = Form1.stpWatch.Elapsed.TotalSeconds
 
         'Check our progress
-        While startFP = False
+        While stopFP = False
             streamReader = FPProcess.StandardOutput
             Dim output As String = streamReader.ReadLine
             If String.IsNullOrEmpty(output) Then
                 ' waiting for more output
             End If
-            fingerprint = fingerprint & output & vbCrLf
+            clientOutput = clientOutput & output & vbCrLf
             currentTime = Form1.stpWatch.Elapsed.TotalSeconds
             ' Lines the client wrote before it exited are still read.
-            If (FPProcess.HasExited = True AndAlso streamReader.EndOfStream) Or currentTime - startTime > 20 Then startFP = True
+            If (FPProcess.HasExited = True AndAlso streamReader.EndOfStream) Or currentTime - startTime > 20 Then stopFP = True
             Application.DoEvents()
         End While
         ' A client still running after 20 seconds is stopped.
@@ -151,8 +151,8 @@ Module tagger1
         FPProcess.Dispose()
 
         ' The returned text always ends with "Completed", even when the client wrote nothing.
-        fingerprint = fingerprint & "Completed"
-        Return fingerprint
+        clientOutput = clientOutput & "Completed"
+        Return clientOutput
     End Function
     Public Function GetTrackTags(ByVal Name As String, ByVal Artist As String) As String
         msxmlHTML = New MSXML2.XMLHTTPClass
