@@ -5,7 +5,7 @@ Imports iTunesLib
 Module tagger1
     Public itunes As iTunesApp = New iTunesAppClass
 
-    Private msxmlHTML As MSXML2.XMLHTTP
+    Private msxmlHTTP As MSXML2.XMLHTTP
 
     Public strArtist As String
     Public strName As String
@@ -155,7 +155,7 @@ Module tagger1
         Return clientOutput
     End Function
     Public Function GetTrackTags(ByVal Name As String, ByVal Artist As String) As String
-        msxmlHTML = New MSXML2.XMLHTTPClass
+        msxmlHTTP = New MSXML2.XMLHTTPClass
 
         Dim maxTags As Integer
         Dim Response As String
@@ -167,11 +167,11 @@ Module tagger1
         post = "http://ws.audioscrobbler.com/1.0/track/" & URLEncode(Artist) & "/" & URLEncode(Name) & "/toptags.xml"
 
         ' False makes the request synchronous, so send blocks until the reply arrives.
-        msxmlHTML.open("GET", post, False)
+        msxmlHTTP.open("GET", post, False)
 
         Try
-            msxmlHTML.send()
-            Response = msxmlHTML.responseText
+            msxmlHTTP.send()
+            Response = msxmlHTTP.responseText
         Catch ex As Exception
             ' "Failed" contains no name element, so a network error returns an empty string.
             Response = "Failed"
@@ -205,11 +205,11 @@ Module tagger1
             End If
         Next
 
-        msxmlHTML = Nothing
+        msxmlHTTP = Nothing
     End Function
 
     Public Function GetArtistTags(ByVal Artist As String) As String
-        msxmlHTML = New MSXML2.XMLHTTPClass
+        msxmlHTTP = New MSXML2.XMLHTTPClass
 
         Dim maxTags As Integer
         Dim Response As String
@@ -221,11 +221,11 @@ Module tagger1
 
         post = "http://ws.audioscrobbler.com/1.0/artist/" & URLEncode(Artist) & "/toptags.xml"
 
-        msxmlHTML.open("GET", post, False)
+        msxmlHTTP.open("GET", post, False)
 
-        msxmlHTML.send()
+        msxmlHTTP.send()
 
-        Response = msxmlHTML.responseText
+        Response = msxmlHTTP.responseText
 
         If InStr(1, Response, "<name>") < 1 Then Return ""
         Arr = Split(Response, "<name>")
@@ -252,7 +252,7 @@ Module tagger1
                 End If
             End If
         Next
-        msxmlHTML = Nothing
+        msxmlHTTP = Nothing
     End Function
 
     Private Function URLEncode(ByVal Text As String) As String
