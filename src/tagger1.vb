@@ -349,8 +349,7 @@ Module tagger1
 
         FoundTags.Label1.Text = "File Path: " & CObj(track).Location
 
-        Dim DialogRes As DialogResult = FoundTags.ShowDialog
-        If DialogRes = DialogResult.OK Then
+        If FoundTags.ShowDialog = DialogResult.OK Then
             Call SaveTags(track)
         End If
 
